@@ -41,8 +41,9 @@ Public Class FrmClave
 
     Private Sub BtnAceptar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnAceptar.Click
         If TexUsuario.Text = "SuperAdmin" And Texclave.Text = "apiapi" Then
-            UsuarioApp.Id = 1
+            UsuarioApp = New ClassEntidadUsuario With {.Id = 1, .NombreUsuario = TexUsuario.Text, .Activo = True}
             esAdministrador = True
+            Me.Close()
             Exit Sub
         End If
         If TexUsuario.Text.Trim.Length = 0 Then
