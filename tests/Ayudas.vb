@@ -8,6 +8,8 @@ Imports Mono.Data.Sqlite
 Public Module Ayudas
 
     Public ReadOnly Property Origen As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Datos")
+    Public ReadOnly Property EstePC As String = SystemInformation.ComputerName
+    Public Raiz As String = ""
     Public Carpeta As String = ""
 
     Public Function BaseDeDatos() As String
@@ -16,7 +18,9 @@ Public Module Ayudas
 
     ''' <summary>Prepara la carpeta y deja ModuleMain como la deja CargarSetUpPuestoXml.</summary>
     Public Sub PrepararDatos(ParamArray sqlPrevio() As String)
-        Carpeta = IO.Path.Combine(IO.Path.GetTempPath(), "MensajeriaUDP-" & Guid.NewGuid().ToString("N"))
+        ' Como {SystemDrive}\Lanletec\MensajeriaUDP\, con Raiz de SystemDrive
+        Raiz = IO.Path.Combine(IO.Path.GetTempPath(), "MensajeriaUDP-" & Guid.NewGuid().ToString("N"))
+        Carpeta = IO.Path.Combine(Raiz, "Lanletec", "MensajeriaUDP")
         IO.Directory.CreateDirectory(Carpeta)
         For Each f As String In {"SetupMensajeriaUDP.xml", "ringout.wav"}
             IO.File.Copy(IO.Path.Combine(Origen, f), IO.Path.Combine(Carpeta, f))
@@ -44,6 +48,7 @@ Public Module Ayudas
         primeraVez = False
         idAdministrador = 0
         idServidor = 0
+        ipTodos = "127.0.0.1"
     End Sub
 
     ''' <summary>Ejecuta SQL en la base de la prueba y devuelve el primer valor.</summary>
@@ -65,6 +70,15 @@ Public Module Ayudas
             Threading.Thread.Sleep(20)
         End While
         Return condicion()
+    End Function
+
+    Public Function Abierto(Of T As Form)() As T
+        Return Application.OpenForms.OfType(Of T)().FirstOrDefault()
+    End Function
+
+    Public Function ErroresApuntados() As String
+        Dim f As String = IO.Path.Combine(Carpeta, "ErroresMensajeriaUDP.txt")
+        Return If(IO.File.Exists(f), IO.File.ReadAllText(f), "")
     End Function
 
 End Module
@@ -109,3 +123,51 @@ Public Class CerrarCajas
         Reloj.Dispose()
     End Sub
 End Class
+
+''' <summary>
+''' La ventana principal tal como la abre Main, con IP TODOS en 127.0.0.1. Al terminar para el hilo
+''' de recepción y suelta los puertos 59900 y 59899 para la prueba siguiente.
+''' </summary>
+Public Class Ventana
+    Implements IDisposable
+
+    Public ReadOnly Frm As New FrmMensajeriaUDP
+
+    Public Sub New()
+        Assert.Equal("127.0.0.1", ipTodos)
+        Frm.Show()
+        Esperar(Function() Frm.Visible, 5)
+    End Sub
+
+    Public ReadOnly Property Consola As String
+        Get
+            Return Frm.RichTextBox1.Text
+        End Get
+    End Property
+
+    Public Function Destino(ByVal nombrePC As String) As CheckBox
+        Return Frm.PanDestinatarios.Controls.OfType(Of CheckBox)().First(Function(c) c.Text = nombrePC)
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Frm.ParaHiloMensajeria()
+        For Each campo As String In {"receptor", "emisor"}
+            Dim udp = CType(GetType(FrmMensajeriaUDP).GetField(campo, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Frm), Net.Sockets.UdpClient)
+            If udp IsNot Nothing Then udp.Close()
+        Next
+        Frm.OrdenCierreMDI = True
+        Frm.Close()
+        Frm.Dispose()
+    End Sub
+End Class
+
+Public Module Puestos
+    ''' <summary>Este PC (Id 1, no emergente), OTROPC (Id 2, rojo) activo y preferido, y APAGADO inactivo.</summary>
+    Public Sub PrepararPuestos(ParamArray sqlPrevio() As String)
+        PrepararDatos({"INSERT INTO Puestos (NombrePC,IP,Activo,Color,Emergente) VALUES ('" & EstePC & "','127.0.0.1',1,'-16777216',0)",
+                       "INSERT INTO Puestos (NombrePC,IP,Activo,Color,Emergente) VALUES ('OTROPC','127.0.0.1',1,'-65536',1)",
+                       "INSERT INTO Puestos (NombrePC,IP,Activo,Color,Emergente) VALUES ('APAGADO','',0,'-16777216',1)",
+                       "INSERT INTO DestinatariosPreferidos (PuestoId,DestinatarioId) VALUES (1,2)"}.Concat(sqlPrevio).ToArray())
+        PConfiguracion = New ClassConfiguracion
+    End Sub
+End Module
