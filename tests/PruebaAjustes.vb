@@ -8,6 +8,28 @@ Public Class PruebaAjustes
     End Function
 
     <Fact>
+    Public Sub ElMenuAbreCadaVentanaYSeCierra()
+        PrepararPuestos()
+        Using cajas As New CerrarCajas(DialogResult.Cancel)
+            Dim botones = {"ButtonVertical", "ButtonUsuarios", "ButtonPuestos", "ButtonPredefinidos"}
+            Dim ventanas = {GetType(FormParametros), GetType(FormUsuarios), GetType(FormPuestos), GetType(FormPredefinidos)}
+            For i As Integer = 0 To botones.Length - 1
+                Dim menu As New FormConfi
+                menu.Show()
+                CType(menu.Controls(botones(i)), Button).PerformClick()
+                Assert.False(menu.Visible)
+                Dim tipo As Type = ventanas(i)
+                Dim abierta As Form = Application.OpenForms.Cast(Of Form)().Single(Function(f) f.GetType() Is tipo)
+                abierta.Close()
+            Next
+            Dim ultimo As New FormConfi
+            ultimo.Show()
+            ultimo.ButtonRutaServidor.PerformClick()
+            Assert.IsType(Of FormRutaServidor)(cajas.Formularios.Single())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ParametrosOcultaElGrupoOcultoYGuardaAlCerrar()
         PrepararPuestos()
         Using cajas As New CerrarCajas(DialogResult.OK), frm As New FormParametros
