@@ -47,7 +47,7 @@ Public Class FormRutaServidor
         PRutaBD = TextBoxRutaServidor.Text
         ' Salva la ruta en el SETUP.XML
         If Not SalvarSetupXml() Then Exit Sub
-        MessageBox.Show("El archivo de configuración se ha actualizado. A continuación el programa finalizará. Ejecute de nuevo para aplicar los cambios.", "Actualización fichero de configuración", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        MessageBox.Show("El archivo de configuración se ha actualizado. Ejecute de nuevo el programa para aplicar los cambios.", "Actualización fichero de configuración", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Me.Close()
     End Sub
 

@@ -36,7 +36,7 @@ Namespace Global.System.Data.OleDb
             End If
             Try
                 AbrirSqlite(ruta)
-            Catch ex As Exception When TypeOf ex Is DllNotFoundException OrElse TypeOf ex Is IO.FileNotFoundException OrElse TypeOf ex Is TypeLoadException
+            Catch ex As Exception When TypeOf ex Is DllNotFoundException OrElse TypeOf ex Is IO.FileNotFoundException OrElse TypeOf ex Is TypeLoadException OrElse TypeOf ex Is TypeInitializationException
                 Throw New InvalidOperationException(String.Format("The '{0}' provider is not registered on the local machine.", proveedor), ex)
             End Try
         End Sub

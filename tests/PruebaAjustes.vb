@@ -110,7 +110,7 @@ Public Class PruebaAjustes
             Assert.Equal("NO HA PROPORCIONADO LA CONTRASEÑA", probar("LUIS", " ", " ", "LU"))
             Assert.Equal("LAS CONTRASEÑAS NO COINCIDEN", probar("LUIS", "1", "2", "LU"))
             Assert.Equal("NO HA PROPORCIONADO INICIALES DEL USUARIO", probar("LUIS", "1", "1", ""))
-            Assert.Equal("EL USUARIO YA EXISTE", probar("ANA", "1", "1", "AN"))
+            Assert.Equal("EL USUARIO YA EXISTE", probar("ana", "1", "1", "AN"))
         End Using
         Assert.Equal(1L, Sql("SELECT COUNT(*) FROM Usuarios"))
     End Sub
@@ -128,7 +128,7 @@ Public Class PruebaAjustes
             Assert.Equal(1L, Sql("SELECT COUNT(*) FROM Puestos WHERE NombrePC='NUEVO' AND Color='-16777216' AND Activo AND Emergente"))
 
             frm.ButtonNuevo.PerformClick()
-            frm.TextBoxNombre.Text = "OTROPC"
+            frm.TextBoxNombre.Text = "otropc"
             frm.ButtonAceptar.PerformClick()
             Assert.Equal("EL PUESTO YA EXISTE", frm.LabelMensajin.Text)
             frm.ButtonNuevo.PerformClick()
@@ -150,6 +150,7 @@ Public Class PruebaAjustes
             Assert.Equal("ACTUALIZACIÓN SATISFACTORIA", frm.LabelMensajin.Text)
         End Using
         Assert.Equal(1L, Sql("SELECT COUNT(*) FROM Puestos WHERE NombrePC='OTROPC' AND Color='" & Color.Blue.ToArgb() & "' AND NOT Activo"))
+        Assert.Equal(4L, Sql("SELECT COUNT(*) FROM Puestos"))
     End Sub
 
     <Fact>
