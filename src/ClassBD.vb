@@ -422,6 +422,9 @@ Public Class ClassBD
                                            Optional ByVal queDS As DataSet = Nothing) As Boolean
         Dim resp As Boolean = False
         Dim cc As String = PCadenaConexion
+        If enCreaGestion Then
+            cc = ccCreaGestion
+        End If
         If generarConexion Then
             If Not CrearConexion(cc, True, conTransaccion) Then Return resp
         End If
@@ -454,10 +457,10 @@ Public Class ClassBD
                         ' any check of the database values.
                         constructor.ConflictOption = ConflictOption.OverwriteChanges
                         If queDS IsNot Nothing Then
-                            adaptador.Update(dsBD, tablaNombre)
+                            adaptador.Update(queDS, tablaNombre)
                             ' AcceptChanges marks every table in the data set as unchanged, not
                             ' only tablaNombre.
-                            dsBD.AcceptChanges()
+                            queDS.AcceptChanges()
                         Else
                             adaptador.Update(DsComun, tablaNombre)
                             DsComun.AcceptChanges()

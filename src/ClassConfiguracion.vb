@@ -5,7 +5,7 @@ Public Class ClassConfiguracion
             tResp = New DataTable
             tResp = ObtenerTabla(PCadenaConexion, "ConfiVertical", False, True)
             If tResp Is Nothing Then End
-            respVertical = VerticalClave("USAR CREDENCIALES") : If respVertical Then usarCredenciales = True
+            respVertical = VerticalClave("USAR CREDENCIALES") : If respVertical = "1" Then usarCredenciales = True
             respVertical = VerticalClave("ID ADMINISTRADOR") : If IsNumeric(respVertical) Then idAdministrador = respVertical
             respVertical = VerticalClave("ID SERVIDOR") : If IsNumeric(respVertical) Then idServidor = respVertical
             ipTodos = VerticalClave("IP TODOS")
@@ -17,7 +17,8 @@ Public Class ClassConfiguracion
                     entidadPuesto.Activo = True
                     entidadPuesto.Color = "-16777216"
                     entidadPuesto.Emergente = True
-                    If InsertarPuesto(entidadPuesto) < 1 Then
+                    entidadPuesto.Id = InsertarPuesto(entidadPuesto)
+                    If entidadPuesto.Id < 1 Then
                         MsgBox("Se ha intentado añadir este PC a la base de datos sin éxito. El programa finalizará.", vbCritical)
                         End
                     End If
@@ -64,7 +65,7 @@ Public Class ClassConfiguracion
     Public Function VerticalClaveGrupo(ByVal grupo As String, ByVal clave As String) As DataRow()
         Dim filtro As String = ""
         filtro = String.Format("GRUPO='{0}' AND CLAVE='{1}'", grupo, clave)
-        Return DsComun.Tables("CONFI_VERTICAL").Select(filtro)
+        Return DsComun.Tables("ConfiVertical").Select(filtro)
     End Function
 
     Public Sub GeneraDicUsuarios()

@@ -196,6 +196,9 @@ Public Class FormParametros
     ' Cerrando aplicación
     Private Sub FormConfiVertical_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         Dim tablaChanges As DataTable = New DataTable
+        ' Commits the cell still being edited and its row, so GetChanges sees that edit too.
+        Dgv.EndEdit()
+        Me.BindingContext(Dgv.DataSource).EndCurrentEdit()
         ' GetChanges returns Nothing when nothing was edited, which the next check covers.
         tablaChanges = DsComun.Tables("ConfiVertical").GetChanges
 

@@ -35,13 +35,11 @@ Public Class FormPredefinidos
 
     Private Sub PresentaDatos()
 
-        ' Rows fill the boxes in the order they are read, not by their Id. With fewer than five
-        ' rows the remaining boxes stay empty, and rows past the fifth are ignored.
-        Dim contador As Integer = 1
-
+        ' Each row fills the group of its Id, the same Id that the group's button saves. A group
+        ' whose Id is missing stays empty.
         For Each fila As DataRow In claseBD.tResp.Rows
 
-            Select Case contador
+            Select Case CInt(fila("Id"))
                 Case 1
                     TextBoxLeyenda1.Text = CStr(fila("Leyenda"))
                     TextBoxMensaje1.Text = CStr(fila("Mensaje"))
@@ -59,8 +57,6 @@ Public Class FormPredefinidos
                     TextBoxMensaje5.Text = CStr(fila("Mensaje"))
             End Select
 
-            contador += 1
-
         Next
 
     End Sub
@@ -71,7 +67,9 @@ Public Class FormPredefinidos
 
         Me.Cursor = Cursors.WaitCursor
 
-        ' Kept so the timer tick can restore the colour of the button that was just saved.
+        ' Kept so the timer tick can restore the colour of the button that was just saved. A
+        ' button still green from an earlier save is restored now.
+        If botonGrabar IsNot Nothing Then botonGrabar.BackColor = Color.LightGray
         botonGrabar = DirectCast(sender, Button)
 
         claseBD.comandoSql = "UPDATE Predefinidos SET Leyenda=@p1,Mensaje=@p2 WHERE Id=@Id"
@@ -117,8 +115,8 @@ Public Class FormPredefinidos
         If claseBD.respComando > 0 Then
 
             botonGrabar.BackColor = Color.GreenYellow
-            ' The green lasts one 500 ms tick. A second save within that time moves the reset to
-            ' the newer button.
+            ' The green lasts one 500 ms tick, counted again from each save.
+            TimerGrabar.Enabled = False
             TimerGrabar.Enabled = True
 
         Else

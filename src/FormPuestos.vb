@@ -69,13 +69,17 @@ Public Class FormPuestos
         'Cargamos los datos en el panel
         id = CType(Dgv.CurrentRow.Cells("Id").Value, Integer)
         TextBoxNombre.Text = CType(Dgv.CurrentRow.Cells("NombrePC").Value, String)
+        TextBoxIP.Text = Dgv.CurrentRow.Cells("IP").Value.ToString
         CheckBoxActivo.Checked = CType(Dgv.CurrentRow.Cells("Activo").Value, Boolean)
         CheckBoxEmergente.Checked = CType(Dgv.CurrentRow.Cells("Emergente").Value, Boolean)
-        ' A null Color leaves the swatch and LabelColorTxt as they were.
+        ' A null Color shows black, as for a new record.
         If Not IsDBNull(Dgv.CurrentRow.Cells("Color").Value) Then
             ' Color holds an ARGB integer as text, for example "-16777216" for opaque black.
             LabelColor.BackColor = System.Drawing.Color.FromArgb(CType(Dgv.CurrentRow.Cells("Color").Value, Integer))
             LabelColorTxt.Text = CType(Dgv.CurrentRow.Cells("Color").Value, String)
+        Else
+            LabelColor.BackColor = System.Drawing.Color.Black
+            LabelColorTxt.Text = CStr(LabelColor.BackColor.ToArgb())
         End If
         If idServidor = id Then
             LabelServidor.Visible = True

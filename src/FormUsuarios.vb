@@ -114,6 +114,7 @@ Public Class FormUsuarios
         ' Clears any password left over from an earlier edit.
         TextBoxClave.Text = ""
         TextBoxRepita.Text = ""
+        CheckBoxNuevaClave.Checked = False
         CheckBoxNuevaClave.Visible = True
         TextBoxNombre.Text = Dgv.CurrentRow.Cells("NombreUsuario").Value
         TextBoxIniciales.Text = Dgv.CurrentRow.Cells("Iniciales").Value

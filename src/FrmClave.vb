@@ -40,7 +40,7 @@ Public Class FrmClave
     End Sub
 
     Private Sub BtnAceptar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnAceptar.Click
-        If TexUsuario.Text = "SuperAdmin" And Texclave.Text = "apiapi" Then
+        If My.Settings.UsuarioMaestro <> "" And TexUsuario.Text = My.Settings.UsuarioMaestro And Texclave.Text = My.Settings.ClaveMaestra Then
             UsuarioApp = New ClassEntidadUsuario With {.Id = 1, .NombreUsuario = TexUsuario.Text, .Activo = True}
             esAdministrador = True
             Me.Close()
@@ -107,7 +107,7 @@ Public Class FrmClave
     End Sub
 
     Private Sub TexUsuario_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TexUsuario.DoubleClick
-        TexUsuario.Text = "SuperAdmin"
+        TexUsuario.Text = My.Settings.UsuarioMaestro
         Texclave.Focus()
     End Sub
 End Class

@@ -167,7 +167,7 @@ Module ModuleMain
                         Else
                             'El operario del argumento entra como tras validarse en FrmClave
                             Dim filas() As DataRow = DsComun.Tables("Usuarios").Select("Id=" & OperarioId)
-                            If filas.Length = 1 Then
+                            If filas.Length = 1 AndAlso CBool(filas(0)("Activo")) Then
                                 UsuarioApp = New ClassEntidadUsuario With {.Id = CInt(filas(0)("Id")), .NombreUsuario = CStr(filas(0)("NombreUsuario")), .Clave = CStr(filas(0)("Clave")), .Activo = CBool(filas(0)("Activo")), .Iniciales = CStr(filas(0)("Iniciales"))}
                                 esAdministrador = (idAdministrador = UsuarioApp.Id)
                                 continuarArranque = True

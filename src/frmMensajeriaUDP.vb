@@ -141,7 +141,7 @@ Public Class FrmMensajeriaUDP
             If LabCaption.Text = "TODOS" Then
                 LabCaption.Text = ""
             End If
-            If InStr(LabCaption.Text, miCheckbox.Text) = 0 Then 'Evitamos repetir el mismo pc
+            If Array.IndexOf(Split(LabCaption.Text, ";"), miCheckbox.Text) < 0 Then 'Evitamos repetir el mismo pc
                 If LabCaption.Text = "" Then
                     LabCaption.Text = miCheckbox.Text
                 Else
@@ -274,12 +274,14 @@ Public Class FrmMensajeriaUDP
                             Dim returnMensaje As String = ""
                             Dim returnMensajeSinCredencial As String = ""
                             arrayTrozos = Split(returnOriginal, "|")
+                            'Emisor y destino son los dos últimos trozos; el texto puede llevar "|"
+                            Dim ultimo As Integer = arrayTrozos.Length - 1
 
                             If usarCredenciales Then
                                 returnMensaje = arrayTrozos(0)
-                                returnMensajeSinCredencial = arrayTrozos(1)
+                                returnMensajeSinCredencial = String.Join("|", arrayTrozos, 1, ultimo - 2)
                             Else
-                                returnMensajeSinCredencial = arrayTrozos(0)
+                                returnMensajeSinCredencial = String.Join("|", arrayTrozos, 0, ultimo - 1)
                             End If
 
                             Dim miscell As New ClaseMensajeriaUDP.Puesto
@@ -289,13 +291,8 @@ Public Class FrmMensajeriaUDP
                             Dim returnColor As String = "-16777216"
                             Dim returnDestinatario As String = ""
 
-                            If usarCredenciales Then
-                                returnEmisor = arrayTrozos(2) 'PC emisor
-                                returnDestinatario = arrayTrozos(3) 'PC o TODOS
-                            Else
-                                returnEmisor = arrayTrozos(1) 'PC emisor
-                                returnDestinatario = arrayTrozos(2) 'PC o TODOS
-                            End If
+                            returnEmisor = arrayTrozos(ultimo - 1) 'PC emisor
+                            returnDestinatario = arrayTrozos(ultimo) 'PC o TODOS
 
                             'Filtramos si el mensaje es para nosotros o si es para todos y el emisor no somos
                             'nosotros
@@ -508,6 +505,9 @@ Public Class FrmMensajeriaUDP
             ButtonCerrar.Enabled = False
             Me.Cursor = Cursors.WaitCursor
             ParaHiloMensajeria()
+            'Soltamos los puertos
+            If Not receptor Is Nothing Then receptor.Close()
+            If Not emisor Is Nothing Then emisor.Close()
             'Para poder salir en el FormClosing sin minimizar
             OrdenCierreMDI = True
             Me.Cursor = Cursors.Default

@@ -42,6 +42,15 @@ Public Class PruebaAjustes
             Assert.Contains("Reinicie la aplicación", cajas.Cajas.Single())
         End Using
         Assert.Equal("7", Sql("SELECT Valor1 FROM ConfiVertical WHERE Clave='ID SERVIDOR'"))
+        ' Lo escrito en la celda se guarda aunque se cierre sin cambiar de fila
+        Using cajas As New CerrarCajas(DialogResult.OK), frm As New FormParametros
+            frm.Show()
+            frm.Dgv.CurrentCell = Fila(frm.Dgv, "Clave", "ID SERVIDOR").Cells("Valor1")
+            frm.Dgv.BeginEdit(True)
+            frm.Dgv.EditingControl.Text = "8"
+            frm.Close()
+        End Using
+        Assert.Equal("8", Sql("SELECT Valor1 FROM ConfiVertical WHERE Clave='ID SERVIDOR'"))
     End Sub
 
     <Fact>
@@ -89,6 +98,10 @@ Public Class PruebaAjustes
             frm.ButtonAceptar.PerformClick()
             Assert.Equal("ACTUALIZACIÓN SATISFACTORIA", frm.LabelMensajin.Text)
             Assert.Equal(1L, Sql("SELECT COUNT(*) FROM Usuarios WHERE NombreUsuario='PEPE' AND Clave='2' AND NOT Activo"))
+            ' La edición siguiente empieza sin pedir contraseña nueva
+            frm.ButtonEditar.PerformClick()
+            frm.ButtonAceptar.PerformClick()
+            Assert.Equal("ACTUALIZACIÓN SATISFACTORIA", frm.LabelMensajin.Text)
         End Using
     End Sub
 
@@ -149,7 +162,7 @@ Public Class PruebaAjustes
             frm.ButtonAceptar.PerformClick()
             Assert.Equal("ACTUALIZACIÓN SATISFACTORIA", frm.LabelMensajin.Text)
         End Using
-        Assert.Equal(1L, Sql("SELECT COUNT(*) FROM Puestos WHERE NombrePC='OTROPC' AND Color='" & Color.Blue.ToArgb() & "' AND NOT Activo"))
+        Assert.Equal(1L, Sql("SELECT COUNT(*) FROM Puestos WHERE NombrePC='OTROPC' AND IP='127.0.0.1' AND Color='" & Color.Blue.ToArgb() & "' AND NOT Activo"))
         Assert.Equal(4L, Sql("SELECT COUNT(*) FROM Puestos"))
     End Sub
 
@@ -174,9 +187,11 @@ Public Class PruebaAjustes
 
     <Fact>
     Public Sub PredefinidosGuardaCadaTextoConSuBoton()
-        PrepararPuestos()
+        PrepararPuestos("DELETE FROM Predefinidos WHERE Id=1", "UPDATE Predefinidos SET Leyenda='Tres' WHERE Id=3")
         Using frm As New FormPredefinidos
             frm.Show()
+            ' Cada caja muestra la fila de su Id, aunque falte otra
+            Assert.Equal("Tres", frm.TextBoxLeyenda3.Text)
             Assert.Equal("LIBRE", frm.TextBoxLeyenda2.Text)
             frm.TextBoxLeyenda2.Text = "Saludo"
             frm.TextBoxMensaje2.Text = "Buenos días"
@@ -184,7 +199,7 @@ Public Class PruebaAjustes
             Assert.Equal(Color.GreenYellow, frm.ButtonSalvar2.BackColor)
         End Using
         Assert.Equal("Saludo|Buenos días", Sql("SELECT Leyenda || '|' || Mensaje FROM Predefinidos WHERE Id=2"))
-        Assert.Equal(4L, Sql("SELECT COUNT(*) FROM Predefinidos WHERE Leyenda='LIBRE'"))
+        Assert.Equal(2L, Sql("SELECT COUNT(*) FROM Predefinidos WHERE Leyenda='LIBRE'"))
     End Sub
 
 End Class

@@ -28,7 +28,8 @@ Public Class PruebaArranque
 
     <Fact>
     Public Sub ArrancaRegistraEstePCYEscuchaEnElPuerto()
-        PrepararArranque()
+        ' USAR CREDENCIALES vacío vale como desactivado
+        PrepararArranque("UPDATE ConfiVertical SET Valor1='' WHERE Clave='USAR CREDENCIALES'")
         Dim p As Process = Lanzar()
         Try
             Assert.True(Esperar(AddressOf Puerto59900, 40))
@@ -52,7 +53,7 @@ Public Class PruebaArranque
     <Fact>
     Public Sub ConIdDeOperarioEntraComoEseUsuarioYSinUsuarioNoArranca()
         PrepararArranque("UPDATE ConfiVertical SET Valor1='1' WHERE Clave='USAR CREDENCIALES'",
-                         "INSERT INTO Usuarios (NombreUsuario,Clave,Activo,Iniciales) VALUES ('ANA','x',1,'AN')")
+                         "INSERT INTO Usuarios (NombreUsuario,Clave,Activo,Iniciales) VALUES ('ANA','x',1,'AN'),('LUIS','y',0,'LU')")
         Dim p As Process = Lanzar("1")
         Try
             Assert.True(Esperar(AddressOf Puerto59900, 40))
@@ -62,13 +63,15 @@ Public Class PruebaArranque
             Terminar(p)
         End Try
 
-        p = Lanzar("99")
-        Try
-            Assert.True(p.WaitForExit(40000))
-            Assert.False(Puerto59900())
-        Finally
-            Terminar(p)
-        End Try
+        For Each otro As String In {"99", "2"}
+            p = Lanzar(otro)
+            Try
+                Assert.True(p.WaitForExit(40000))
+                Assert.False(Puerto59900())
+            Finally
+                Terminar(p)
+            End Try
+        Next
     End Sub
 
     <Fact>

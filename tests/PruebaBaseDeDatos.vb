@@ -43,6 +43,22 @@ Public Class PruebaBaseDeDatos
     End Sub
 
     <Fact>
+    Public Sub GrabaConjuntoRegistrosGuardaElDataSetDadoEnLaBaseDeGestion()
+        PrepararDatos()
+        Dim bd As New ClassBD
+        Dim propio As New DataSet
+        propio.Tables.Add(bd.ObtenerTabla(PCadenaConexion, "Predefinidos", True, False))
+        propio.Tables(0).TableName = "Predefinidos"
+        propio.Tables(0).Rows(0)("Leyenda") = "Uno"
+        ccCreaGestion = PCadenaConexion
+        PCadenaConexion = PCadenaConexion.Replace(BaseDeDatos(), IO.Path.Combine(Carpeta, "Otra.accdb"))
+        Using cajas As New CerrarCajas(DialogResult.OK)
+            Assert.True(bd.GrabaConjuntoRegistros("Predefinidos", "SELECT * FROM Predefinidos", Nothing, "ACTUALIZAR", True, True, False, False, True, propio))
+        End Using
+        Assert.Equal("Uno", Sql("SELECT Leyenda FROM Predefinidos WHERE Id=1"))
+    End Sub
+
+    <Fact>
     Public Sub LaConfiguracionRegistraEstePCYCargaParametrosUsuariosActivosYPredefinidosNoLibres()
         PrepararDatos("UPDATE ConfiVertical SET Valor1='1' WHERE Clave='USAR CREDENCIALES'",
                       "UPDATE ConfiVertical SET Valor1='3' WHERE Clave='ID ADMINISTRADOR'",
@@ -52,6 +68,8 @@ Public Class PruebaBaseDeDatos
         Assert.True(usarCredenciales)
         Assert.Equal(3, idAdministrador)
         Assert.Equal(EstePC, PuestoApp.NombrePC)
+        Assert.Equal(1, PuestoApp.Id)
+        Assert.Single(PConfiguracion.VerticalClaveGrupo("GENERAL", "IP TODOS"))
         Assert.True(PuestoApp.Activo)
         Assert.Equal(1L, Sql("SELECT COUNT(*) FROM Puestos WHERE NombrePC='" & EstePC & "' AND Activo"))
         Assert.Equal({"AN"}, dicUsuarios.Values.ToArray())

@@ -80,6 +80,9 @@ Public Class PruebaVentana
             Assert.True(Esperar(Function() v.Consola.Contains("Recibido")))
             enviar("a todos|OTROPC|TODOS")
             Assert.True(Esperar(Function() v.Consola.Contains("a todos")))
+            ' El separador dentro del texto no mueve el emisor ni el destino
+            enviar("uno|dos|OTROPC|" & EstePC)
+            Assert.True(Esperar(Function() v.Consola.Contains("OTROPC" & vbCrLf & "uno|dos")))
             Assert.DoesNotContain("para otro", v.Consola)
             Assert.DoesNotContain("desde aqui", v.Consola)
             ' En el color de OTROPC y, como este PC no es emergente, con el icono parpadeando
@@ -91,9 +94,9 @@ Public Class PruebaVentana
             usarCredenciales = True
             PuestoApp.Emergente = True
             v.Frm.Timer500ms.Stop()
-            enviar("PEPE|con usuario|OTROPC|" & EstePC)
+            enviar("PEPE|con usuario|y barra|OTROPC|" & EstePC)
             Assert.True(Esperar(Function() v.Consola.Contains("OTROPC - PEPE")))
-            Assert.Contains("con usuario", v.Consola)
+            Assert.Contains("con usuario|y barra", v.Consola)
             Assert.False(v.Frm.Timer500ms.Enabled)
         End Using
     End Sub
