@@ -61,7 +61,7 @@ Public Class FrmClave
             Filas = DsComun.Tables("Usuarios").Select(Condicion)
         Catch ex As Exception
             MsgBox("Error al comprobar las credenciales", MsgBoxStyle.Critical)
-            SalvarError("FrmClave->BtnAceptar.Click" & Chr(13) & Chr(10) & ex.Message)
+            SalvarError("FrmClave->BtnAceptar.Click" & vbCrLf & ex.Message)
             Exit Sub
         End Try
         If Filas Is Nothing Then
@@ -95,10 +95,10 @@ Public Class FrmClave
         TexUsuario.Focus()
     End Sub
 
-    Private Sub CajaObtieneFoco(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TexUsuario.LostFocus, Texclave.LostFocus
+    Private Sub CajaPierdeFoco(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TexUsuario.LostFocus, Texclave.LostFocus
         CType(sender, TextBox).BackColor = Drawing.Color.White
     End Sub
-    Private Sub CajaPierdeFoco(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TexUsuario.GotFocus, Texclave.GotFocus
+    Private Sub CajaObtieneFoco(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TexUsuario.GotFocus, Texclave.GotFocus
         CType(sender, TextBox).BackColor = Drawing.Color.Yellow
     End Sub
 
