@@ -262,7 +262,7 @@ Public Class ClassBD
     ''' string before converting the result.
     ''' </summary>
     Function EjecutarEscalarConConexion(ByVal conTransaccion As Boolean) As Object
-        Dim ojbEscalar As Object = Nothing
+        Dim objEscalar As Object = Nothing
         Try
             If conexion.State = ConnectionState.Closed Then conexion.Open()
             comando = New OleDbCommand(comandoSql, conexion)
@@ -275,14 +275,14 @@ Public Class ClassBD
                         comando.Parameters.AddWithValue(parametro.Key, parametro.Value)
                     Next
                 End If
-                ojbEscalar = comando.ExecuteScalar
+                objEscalar = comando.ExecuteScalar
             End Using
         Catch ex As Exception
-            ojbEscalar = "ERROR"
+            objEscalar = "ERROR"
             MsgBox("Ha ocurrido un error al ejecutar una consulta escalar a la base de datos.", MsgBoxStyle.Critical)
             SalvarError("ClassBD :: EjecutarEscalarConConexion" + ControlChars.NewLine + comandoSql + ControlChars.NewLine + ex.Message)
         End Try
-        Return ojbEscalar
+        Return objEscalar
     End Function
 
     ''' <summary>

@@ -102,21 +102,21 @@ Public Class FormPuestos
             Exit Sub
         End If
         Me.Cursor = Cursors.WaitCursor
-        Dim id2 As Integer = 0
+        Dim resp As Integer = 0
         Dim pc As New ClassEntidadPuesto
         ' An id of 0 marks a new record; ButtonNuevo sets it, and EditarRegistro loads the real
         ' Id.
         If id = 0 Then  'nuevo
             ' ExistePuesto returns -1 on error and 0 when the name is free; any other value counts
             ' as a duplicate.
-            id2 = PConfiguracion.ExistePuesto(TextBoxNombre.Text, 0)
-            If id2 = -1 Then
+            resp = PConfiguracion.ExistePuesto(TextBoxNombre.Text, 0)
+            If resp = -1 Then
                 'hubo un error
                 Me.Cursor = Cursors.Default
                 ' Leaving here keeps the panel open with the entered data.
                 Exit Sub
             End If
-            If id2 = 0 Then  'ok seguimos
+            If resp = 0 Then  'ok seguimos
                 pc.NombrePC = TextBoxNombre.Text
                 pc.IP = TextBoxIP.Text
                 pc.Activo = CheckBoxActivo.Checked
@@ -134,13 +134,13 @@ Public Class FormPuestos
                 Mensajin("EL PUESTO YA EXISTE")
             End If
         Else    'actualizamos
-            id2 = PConfiguracion.ExistePuesto(TextBoxNombre.Text, id)
-            If id2 = -1 Then
+            resp = PConfiguracion.ExistePuesto(TextBoxNombre.Text, id)
+            If resp = -1 Then
                 'hubo un error
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End If
-            If id2 = 0 Then ' OK
+            If resp = 0 Then ' OK
                 pc.Id = id
                 pc.NombrePC = TextBoxNombre.Text
                 pc.IP = TextBoxIP.Text

@@ -235,7 +235,7 @@ Public Class FrmMensajeriaUDP
 
             'Convertimos el mensaje a un array de byte y lo enviamos
             Dim bytesSent As Byte() = System.Text.Encoding.UTF8.GetBytes(mensaje)
-            emisor.Connect(ipTodos, puerto)
+            emisor.Connect(ipDestino, puerto)
             emisor.Send(bytesSent, bytesSent.Length)
 
         Catch e As System.Reflection.TargetInvocationException
