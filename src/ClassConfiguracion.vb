@@ -2,7 +2,6 @@ Public Class ClassConfiguracion
     Inherits ClassBD
     Public Sub New()
         Try
-            tResp = New DataTable
             tResp = ObtenerTabla(PCadenaConexion, "ConfiVertical", False, True)
             If tResp Is Nothing Then End
             respVertical = VerticalClave("USAR CREDENCIALES") : If respVertical = "1" Then usarCredenciales = True
@@ -22,16 +21,13 @@ Public Class ClassConfiguracion
                         MsgBox("Se ha intentado añadir este PC a la base de datos sin éxito. El programa finalizará.", vbCritical)
                         End
                     End If
-                    PuestoApp = New ClassEntidadPuesto
                     PuestoApp = entidadPuesto
                 End If
-                tResp = New DataTable
                 comandoSql = "SELECT * FROM Usuarios"
                 tResp = ObtenerTabla(PCadenaConexion, "Usuarios", True, True)
                 If tResp Is Nothing Then End
                 GeneraDicUsuarios()
             End If
-            tResp = New DataTable
             tResp = ObtenerTabla(PCadenaConexion, "Predefinidos", False, False)
             If Not tResp Is Nothing AndAlso tResp.Rows.Count > 0 Then
                 listaPredefinidos = New Hashtable
@@ -148,7 +144,6 @@ Public Class ClassConfiguracion
     End Function
 
     Public Function CargarPuestoPorNombre(ByVal nombre As String) As Boolean
-        tResp = New DataTable
         comandoSql = "SELECT * FROM Puestos WHERE NombrePC=@pNombrePC"
         listaParametros = New Dictionary(Of String, Object)
         listaParametros.Add("@pNombrePC", nombre)

@@ -195,7 +195,7 @@ Public Class FormParametros
 
     ' Cerrando aplicación
     Private Sub FormConfiVertical_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
-        Dim tablaChanges As DataTable = New DataTable
+        Dim tablaChanges As DataTable
         ' Commits the cell still being edited and its row, so GetChanges sees that edit too.
         Dgv.EndEdit()
         Me.BindingContext(Dgv.DataSource).EndCurrentEdit()

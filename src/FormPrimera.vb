@@ -117,9 +117,6 @@ Public Class FormPrimera
             Exit Sub
         End If
 
-        ' Conecta con la BD
-        Dim conexion = New ClassBD
-
         ' Realiza operaciones en la BD
         primerPuesto = PConfiguracion.ExistePuesto(puestoNombre, 0)
         ' -1 closes the form with no message and resultadoOK still False. 0 means not found, so

@@ -102,8 +102,7 @@ Public Class FrmMensajeriaUDP
                 Dim y1 As Integer = 65
                 Dim counter As Integer = 1
 
-                For Each x In listaPredefinidos
-                    Dim elemento As DictionaryEntry = x
+                For Each elemento As DictionaryEntry In listaPredefinidos
                     Dim btn As New Button
                     btn.Name = "Predefinido" & counter.ToString
                     btn.Tag = CStr(elemento.Value)
@@ -261,8 +260,6 @@ Public Class FrmMensajeriaUDP
                         Dim receiveBytes As Byte() = receptor.Receive(ipEndPoint)
                         'Mensaje recibido
                         Dim stConsola As String = ""
-                        'Cadena IP del remitente
-                        Dim returnData As String = ipEndPoint.Address.ToString()
 
                         'Datos originales recibidos
                         Dim returnOriginal As String = Encoding.UTF8.GetString(receiveBytes)
@@ -283,9 +280,6 @@ Public Class FrmMensajeriaUDP
                             Else
                                 returnMensajeSinCredencial = String.Join("|", arrayTrozos, 0, ultimo - 1)
                             End If
-
-                            Dim miscell As New ClaseMensajeriaUDP.Puesto
-
 
                             Dim returnEmisor As String = ""
                             Dim returnColor As String = "-16777216"
@@ -335,7 +329,6 @@ Public Class FrmMensajeriaUDP
             End While
         Catch e As System.Reflection.TargetInvocationException
             MsgBox("Se ha producido un error al recibir el mensaje.", vbCritical)
-            Dim excepcionInterna As Exception = e.InnerException
         Catch ex As Exception
             MsgBox("Se ha producido un error al recibir el mensaje", vbCritical)
         End Try
