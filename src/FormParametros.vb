@@ -194,7 +194,7 @@ Public Class FormParametros
     End Sub
 
     ' Cerrando aplicación
-    Private Sub FormConfiVertical_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+    Private Sub FormParametros_Closing(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         Dim tablaChanges As DataTable
         ' Commits the cell still being edited and its row, so GetChanges sees that edit too.
         Dgv.EndEdit()
